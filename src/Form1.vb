@@ -342,7 +342,7 @@ Public Class Form1
 
         ' check for updates before launching the app
         ' if new version is found then simply exit
-        If rbCheckForUpdate() = True Then Application.Exit()
+        If rbCheckForUpdate() = True Then End
 
         ' check for current license, if no license then we show the sample file
         If CheckLicense("") = False Then
