@@ -43,7 +43,7 @@ Public Class Form1
         Dim iColWidth As Integer = CInt((Me.Width - gridResults.Location.X - gridResults.RowHeadersWidth) / 13)
         If iColWidth < 50 Then iColWidth = 50
 
-        Using objReader As New TextFieldParser(sFileName, System.Text.Encoding.UTF7)
+        Using objReader As New TextFieldParser(sFileName, System.Text.Encoding.UTF8)
         With objReader
             .TextFieldType = FieldType.Delimited
             .Delimiters = New String() {",", vbTab} ' set parser to delimited file, column separated by commas or tabs
@@ -73,25 +73,24 @@ Public Class Form1
                     If currentRow.Length > 1 Then ' check to make sure there's at least two columns in an acceptable row
                         If currentRow(0).Length > 7 Then ' check to see if this is a valid row, must have Date and Time
                             ' A row counts as dated only when the first field has '-' at positions
-                            ' 4 and 7, as in yyyy-mm-dd. Its first 19 characters are then parsed
-                            ' as date and time.
-                            If currentRow(0).Substring(4, 1) = "-" And currentRow(0).Substring(7, 1) = "-" Then
-                                dcrLastDate = CDate(currentRow(0).Substring(0, 19)) ' grab yyyy-mm-dd hh:mm:ss column
+                            ' 4 and 7, as in yyyy-mm-dd, and its first 19 characters (or fewer)
+                            ' read as a date and time. An undated row is skipped.
+                            If currentRow(0).Substring(4, 1) = "-" And currentRow(0).Substring(7, 1) = "-" And IsDate(Mid(currentRow(0), 1, 19)) Then
+                                dcrLastDate = CDate(Mid(currentRow(0), 1, 19)) ' grab yyyy-mm-dd hh:mm:ss column
                             End If
-                            ' Only the first five characters of the kWh field are read, so
-                            ' "1.23456" is taken as 1.234. A field shorter than five characters,
-                            ' such as "0.5", leaves the reading at zero, and the row is skipped.
-                            If Len(Trim(currentRow(1))) >= 5 Then
-                                If IsNumeric(currentRow(1).Substring(0, 5)) Then
-                                    dcrLastkWh = CDbl(currentRow(1).Substring(0, 5)) ' grab numerical column
+                            ' The whole kWh field is read. A field that is not a number leaves the
+                            ' reading at zero, and the row is skipped.
+                            If Len(Trim(currentRow(1))) > 0 Then
+                                If IsNumeric(currentRow(1)) Then
+                                    dcrLastkWh = CDbl(currentRow(1)) ' grab numerical column
                                 End If
                             End If
                         End If
                     End If
 
                     '----------------------------------------------
-                    ' If we have a valid kWh reading, process the row data
-                    If dcrLastkWh > 0 Then
+                    ' If we have a dated row with a valid kWh reading, process the row data
+                    If dcrLastkWh > 0 And dcrLastDate <> Nothing Then
 
                         ' Check to see if we should add extra EV kWh
                         If chkAddEV.Checked Then

@@ -46,17 +46,19 @@ Public Class RulesTests
     End Sub
 
     <Fact>
-    Public Sub Reading_SkipsAShortKwhField_AndAMissingFileWarnsAndKeepsTheData()
+    Public Sub Reading_TakesTheWholeKwhField_SkipsAnUnreadableDate_AndAMissingFileWarnsAndKeepsTheData()
         Using frm As Form1 = StartForm1()
-            ParseTextFile(frm, WriteData("2024-03-01 00:00:00,0.5", "2024-03-01 01:00:00,0.500"))
-            Assert.Equal(0.5, Assert.Single(frm.Chart1.Series(0).Points).YValues(0))
+            ParseTextFile(frm, WriteData("2024-03-01 00:00:00,0.5", "2024-03-01 01:00:00,1.23456", "2024-03-01 02:00,0.500", "2024-13-45 03:00:00,0.700"))
+            Assert.Equal({0.5, 1.23456, 0.5}, frm.Chart1.Series(0).Points.Select(Function(p) p.YValues(0)))
+            Assert.Equal(Cursors.Default, frm.Cursor)
             Dim dates As String() = GridRow(frm, 0)
+            Assert.Equal({"Mar-2024", "Total", "Average"}, dates)
             Using d As New Dialogs()
                 ParseTextFile(frm, Path.Combine(Path.GetTempPath(), "no-such-file.csv"))
                 Assert.Contains("File not found", Assert.Single(d.Texts))
             End Using
             Assert.Equal(dates, GridRow(frm, 0))
-            Assert.Single(frm.Chart1.Series(0).Points)
+            Assert.Equal(3, frm.Chart1.Series(0).Points.Count)
         End Using
     End Sub
 
