@@ -420,22 +420,22 @@ Public Class Form1
                                     ByVal eTimeOfUse As TimeOfDayUse, ByVal eTimeOfYear As TimeOfYearRate, _
                                     ByVal eSchedule As ScheduleName) As Double
         ' Figure out the cost at the current tier
-        Dim cCostPerKwhAtTier As Double = 0
+        Dim cCostAtTier As Double = 0
         Select Case eSchedule
             Case ScheduleName.ScheduleD
                 ' Schedule-D has single rate so Tier-TOU would not apply. Just select the
                 ' tier directly and calculate the total
                 Select Case iTier
                     Case 1
-                        cCostPerKwhAtTier = dKwh * 0.13  ' tier1
+                        cCostAtTier = dKwh * 0.13  ' tier1
                     Case 2
-                        cCostPerKwhAtTier = dKwh * 0.16  ' tier2
+                        cCostAtTier = dKwh * 0.16  ' tier2
                     Case 3
-                        cCostPerKwhAtTier = dKwh * 0.26  ' tier3
+                        cCostAtTier = dKwh * 0.26  ' tier3
                     Case 4
-                        cCostPerKwhAtTier = dKwh * 0.29  ' tier4
+                        cCostAtTier = dKwh * 0.29  ' tier4
                     Case Else
-                        cCostPerKwhAtTier = dKwh * 0.33  ' tier5
+                        cCostAtTier = dKwh * 0.33  ' tier5
                 End Select
             Case ScheduleName.ScheduleTOU_D_TEV
                 ' time-of-day useage Schedule-TEV
@@ -443,48 +443,48 @@ Public Class Form1
                     Case TimeOfDayUse.SuperOffPeak
                         If iTier = 1 Then  ' LOW TIER
                             If eTimeOfYear = TimeOfYearRate.Summer Then
-                                cCostPerKwhAtTier = dKwh * 0.12  ' tier1 summer
+                                cCostAtTier = dKwh * 0.12  ' tier1 summer
                             Else
-                                cCostPerKwhAtTier = dKwh * 0.12  ' tier1 winter
+                                cCostAtTier = dKwh * 0.12  ' tier1 winter
                             End If
                         Else ' HIGH TIER
                             If eTimeOfYear = TimeOfYearRate.Summer Then
-                                cCostPerKwhAtTier = dKwh * 0.18  ' tier2 summer
+                                cCostAtTier = dKwh * 0.18  ' tier2 summer
                             Else
-                                cCostPerKwhAtTier = dKwh * 0.18  ' tier2 winter
+                                cCostAtTier = dKwh * 0.18  ' tier2 winter
                             End If
                         End If
                     Case TimeOfDayUse.OnPeak
                         If iTier = 1 Then  ' LOW TIER
                             If eTimeOfYear = TimeOfYearRate.Summer Then
-                                cCostPerKwhAtTier = dKwh * 0.28  ' tier1 summer
+                                cCostAtTier = dKwh * 0.28  ' tier1 summer
                             Else
-                                cCostPerKwhAtTier = dKwh * 0.14  ' tier1 winter
+                                cCostAtTier = dKwh * 0.14  ' tier1 winter
                             End If
                         Else ' HIGH TIER
                             If eTimeOfYear = TimeOfYearRate.Summer Then
-                                cCostPerKwhAtTier = dKwh * 0.61  ' tier2 summer
+                                cCostAtTier = dKwh * 0.61  ' tier2 summer
                             Else
-                                cCostPerKwhAtTier = dKwh * 0.28  ' tier2 winter
+                                cCostAtTier = dKwh * 0.28  ' tier2 winter
                             End If
                         End If
                     Case Else  ' must be OffPeak
                         If iTier = 1 Then  ' LOW TIER
                             If eTimeOfYear = TimeOfYearRate.Summer Then
-                                cCostPerKwhAtTier = dKwh * 0.14  ' tier1 summer
+                                cCostAtTier = dKwh * 0.14  ' tier1 summer
                             Else
-                                cCostPerKwhAtTier = dKwh * 0.13  ' tier1 winter
+                                cCostAtTier = dKwh * 0.13  ' tier1 winter
                             End If
                         Else ' HIGH TIER
                             If eTimeOfYear = TimeOfYearRate.Summer Then
-                                cCostPerKwhAtTier = dKwh * 0.28  ' tier2 summer
+                                cCostAtTier = dKwh * 0.28  ' tier2 summer
                             Else
-                                cCostPerKwhAtTier = dKwh * 0.25  ' tier2 winter
+                                cCostAtTier = dKwh * 0.25  ' tier2 winter
                             End If
                         End If
                 End Select
         End Select
-        Return cCostPerKwhAtTier
+        Return cCostAtTier
 
     End Function
 
@@ -496,7 +496,7 @@ Public Class Form1
     ''' = 0.048.
     ''' </summary>
     Private Function GetSolarKwh(ByVal dSolarKwh As Double, ByVal iHourOfDay As Integer, ByVal eTimeOfYear As TimeOfYearRate) As Double
-        Dim dSolarUnit As Double = 0, dSolarMaxInt As Double = 0
+        Dim dSolarFraction As Double = 0
         Dim dSolarCurrIncrement As Double = 0.2, dSolarCurrDecrement As Double = 0.125
         If eTimeOfYear = TimeOfYearRate.Summer Then
             dSolarCurrIncrement = 0.2
@@ -507,15 +507,15 @@ Public Class Form1
         End If
         If iHourOfDay >= 6 And iHourOfDay <= 11 Then
             ' morning hour rampup
-            dSolarMaxInt = (iHourOfDay - 5) * dSolarCurrIncrement
+            dSolarFraction = (iHourOfDay - 5) * dSolarCurrIncrement
         ElseIf iHourOfDay >= 12 And iHourOfDay <= 20 Then
             ' afternoon hour rampdown
-            dSolarMaxInt = (20 - iHourOfDay) * dSolarCurrDecrement
+            dSolarFraction = (20 - iHourOfDay) * dSolarCurrDecrement
         End If
         ' Caps the fraction at the full entered output. Summer hour 11 would otherwise give 6 ×
         ' 0.2 = 1.2.
-        If dSolarMaxInt > 1 Then dSolarMaxInt = 1
-        Return dSolarKwh * dSolarMaxInt
+        If dSolarFraction > 1 Then dSolarFraction = 1
+        Return dSolarKwh * dSolarFraction
     End Function
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
