@@ -52,7 +52,7 @@ Public Class Form1
             Dim sOutp As String = ""
             Dim iPrevMonthNum As Integer = 0
             Dim cDCost As Decimal = 0, cTCost As Decimal = 0
-            Dim iTierDno As Integer = 0, iTierNum As Integer = 0
+            Dim iTierD As Integer = 0, iTierTEV As Integer = 0
             Dim dHourTotal As Double = 0
             Dim vCost(2, 0) As String, vMonthTotal_D As Decimal = 0, vMonthTotal_TOUD_TEV As Decimal = 0
 
@@ -125,8 +125,8 @@ Public Class Form1
                             dHourTotal = 0
                             vMonthTotal_D = 0
                             vMonthTotal_TOUD_TEV = 0
-                            iTierDno = 1
-                            iTierNum = 1
+                            iTierD = 1
+                            iTierTEV = 1
                             ' Column 0 of vCost stays empty and months fill columns 1 to UBound.
                             ' That is why the summary loop starts at 1, and why UBound > 0 means
                             ' at least one month was read.
@@ -144,33 +144,33 @@ Public Class Form1
                         ' example, 390 kWh so far plus a 10 kWh hour gives 400, and all 10 kWh are
                         ' charged at tier 2.
                         If dHourTotal <= 397.0 Then
-                            iTierNum = 1
+                            iTierTEV = 1
                         Else
-                            iTierNum = 2
+                            iTierTEV = 2
                         End If
 
                         ' Schedule-D uses five cumulative tiers with breaks at 305, 397, 611 and
                         ' 745 kWh. The bounds must stay in ascending order because the first
                         ' matching branch wins.
                         If dHourTotal <= 305.0 Then
-                            iTierDno = 1
+                            iTierD = 1
                         ElseIf dHourTotal <= 397.0 Then
-                            iTierDno = 2
+                            iTierD = 2
                         ElseIf dHourTotal <= 611.0 Then
-                            iTierDno = 3
+                            iTierD = 3
                         ElseIf dHourTotal <= 745.0 Then
-                            iTierDno = 4
+                            iTierD = 4
                         Else
-                            iTierDno = 5
+                            iTierD = 5
                         End If
                         ' figure out base cost of this tier, let's start with 'D' schedule
-                        cDCost = GetCostAtTier(dcrLastkWh, iTierDno, GetTimeOfDayUse(dcrLastDate), GetSeason(dcrLastDate), ScheduleName.ScheduleD)
+                        cDCost = GetCostAtTier(dcrLastkWh, iTierD, GetTimeOfDayUse(dcrLastDate), GetSeason(dcrLastDate), ScheduleName.ScheduleD)
                         vMonthTotal_D = vMonthTotal_D + cDCost
                         ' An unchecked schedule leaves its month value at "0", so it charts and
                         ' totals as zero. The running total itself is still kept.
                         If chkScheduleD.Checked Then vCost(1, UBound(vCost, 2)) = CStr(vMonthTotal_D)
 
-                        cTCost = GetCostAtTier(dcrLastkWh, iTierNum, GetTimeOfDayUse(dcrLastDate), GetSeason(dcrLastDate), ScheduleName.ScheduleTOU_D_TEV)
+                        cTCost = GetCostAtTier(dcrLastkWh, iTierTEV, GetTimeOfDayUse(dcrLastDate), GetSeason(dcrLastDate), ScheduleName.ScheduleTOU_D_TEV)
                         vMonthTotal_TOUD_TEV = vMonthTotal_TOUD_TEV + cTCost
                         If chkScheduleTEV.Checked Then vCost(2, UBound(vCost, 2)) = CStr(vMonthTotal_TOUD_TEV)
 
@@ -179,7 +179,7 @@ Public Class Form1
 
                         ' generate the output report
                         sOutp = sOutp & dcrLastDate.ToString & vbTab & dcrLastkWh.ToString & vbTab & _
-                            CStr(cDCost) & vbTab & CStr(iTierDno) & vbTab & CStr(cTCost) & vbTab & CStr(iTierNum) & vbTab & _
+                            CStr(cDCost) & vbTab & CStr(iTierD) & vbTab & CStr(cTCost) & vbTab & CStr(iTierTEV) & vbTab & _
                             GetTimeOfDayUse(dcrLastDate).ToString & vbTab & GetSeason(dcrLastDate).ToString & vbTab & vbCrLf
 
                         iPrevMonthNum = CInt(dcrLastDate.Month)
