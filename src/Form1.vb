@@ -47,8 +47,8 @@ Public Class Form1
         With objReader
             .TextFieldType = FieldType.Delimited
             .Delimiters = New String() {",", vbTab} ' set parser to delimited file, column separated by commas or tabs
-            Dim dcrLastDate As Date = Now
-            Dim dcrLastkWh As Double = 0
+            Dim dtRowDate As Date = Now
+            Dim dRowKwh As Double = 0
             Dim sOutp As String = ""
             Dim iPrevMonthNum As Integer = 0
             Dim cDCost As Decimal = 0, cTCost As Decimal = 0
@@ -65,8 +65,8 @@ Public Class Form1
                     Me.Cursor = Cursors.WaitCursor
                     ' Reset for each row so a skipped row never reuses the previous row's values.
                     ' A zero reading means the row is ignored.
-                    dcrLastDate = Nothing
-                    dcrLastkWh = 0
+                    dtRowDate = Nothing
+                    dRowKwh = 0
                     Dim currentRow As String() ' containing current row record
                     currentRow = .ReadFields ' read one row from the file
 
@@ -76,13 +76,13 @@ Public Class Form1
                             ' 4 and 7, as in yyyy-mm-dd, and its first 19 characters (or fewer)
                             ' read as a date and time. An undated row is skipped.
                             If currentRow(0).Substring(4, 1) = "-" And currentRow(0).Substring(7, 1) = "-" And IsDate(Mid(currentRow(0), 1, 19)) Then
-                                dcrLastDate = CDate(Mid(currentRow(0), 1, 19)) ' grab yyyy-mm-dd hh:mm:ss column
+                                dtRowDate = CDate(Mid(currentRow(0), 1, 19)) ' grab yyyy-mm-dd hh:mm:ss column
                             End If
                             ' The whole kWh field is read. A field that is not a number leaves the
                             ' reading at zero, and the row is skipped.
                             If Len(Trim(currentRow(1))) > 0 Then
                                 If IsNumeric(currentRow(1)) Then
-                                    dcrLastkWh = CDbl(currentRow(1)) ' grab numerical column
+                                    dRowKwh = CDbl(currentRow(1)) ' grab numerical column
                                 End If
                             End If
                         End If
@@ -90,7 +90,7 @@ Public Class Form1
 
                     '----------------------------------------------
                     ' If we have a dated row with a valid kWh reading, process the row data
-                    If dcrLastkWh > 0 And dcrLastDate <> Nothing Then
+                    If dRowKwh > 0 And dtRowDate <> Nothing Then
 
                         ' Check to see if we should add extra EV kWh
                         If chkAddEV.Checked Then
@@ -99,8 +99,8 @@ Public Class Form1
                                 If IsNumeric(Trim(txtEVkwh.Text)) Then
                                     ' Extra EV kWh go only into super off-peak hours 0 through 5,
                                     ' so the default 3.52 adds 6 × 3.52 = 21.12 kWh per day.
-                                    If GetTimeOfDayUse(dcrLastDate) = TimeOfDayUse.SuperOffPeak Then
-                                        dcrLastkWh = dcrLastkWh + txtEVkwh.Text
+                                    If GetTimeOfDayUse(dtRowDate) = TimeOfDayUse.SuperOffPeak Then
+                                        dRowKwh = dRowKwh + txtEVkwh.Text
                                     End If
                                 End If
                             End If
@@ -112,13 +112,13 @@ Public Class Form1
                                     ' Solar is subtracted after the positive-reading check, so an
                                     ' hour can end up negative. It then lowers the month's running
                                     ' total and adds a negative cost.
-                                    dcrLastkWh = dcrLastkWh - GetSolarKwh(txtSolarKwh.Text, dcrLastDate.Hour, GetSeason(dcrLastDate))
+                                    dRowKwh = dRowKwh - GetSolarKwh(txtSolarKwh.Text, dtRowDate.Hour, GetSeason(dtRowDate))
                                 End If
                             End If
                         End If
 
                         ' Handle new month's data, if there is - then reset the month totals
-                        If CInt(dcrLastDate.Month) <> iPrevMonthNum Then
+                        If CInt(dtRowDate.Month) <> iPrevMonthNum Then
                             ' A change of month number starts new totals and tiers, so rows must
                             ' come in time order. A month that reappears later gets a new column
                             ' instead of joining the earlier one.
@@ -131,13 +131,13 @@ Public Class Form1
                             ' That is why the summary loop starts at 1, and why UBound > 0 means
                             ' at least one month was read.
                             ReDim Preserve vCost(2, UBound(vCost, 2) + 1) ' expand cost matrix for each new month
-                            vCost(0, UBound(vCost, 2)) = dcrLastDate.ToString("MMM") & "-" & dcrLastDate.Year.ToString
+                            vCost(0, UBound(vCost, 2)) = dtRowDate.ToString("MMM") & "-" & dtRowDate.Year.ToString
                             vCost(1, UBound(vCost, 2)) = "0"
                             vCost(2, UBound(vCost, 2)) = "0"
                         End If
 
                         ' calculate the running monthly total
-                        dHourTotal = dHourTotal + dcrLastkWh
+                        dHourTotal = dHourTotal + dRowKwh
 
                         ' The TEV tier is chosen from the running month total after this hour is
                         ' added, so the whole hour is priced at the tier where it ends. For
@@ -164,25 +164,25 @@ Public Class Form1
                             iTierD = 5
                         End If
                         ' figure out base cost of this tier, let's start with 'D' schedule
-                        cDCost = GetCostAtTier(dcrLastkWh, iTierD, GetTimeOfDayUse(dcrLastDate), GetSeason(dcrLastDate), ScheduleName.ScheduleD)
+                        cDCost = GetCostAtTier(dRowKwh, iTierD, GetTimeOfDayUse(dtRowDate), GetSeason(dtRowDate), ScheduleName.ScheduleD)
                         vMonthTotal_D = vMonthTotal_D + cDCost
                         ' An unchecked schedule leaves its month value at "0", so it charts and
                         ' totals as zero. The running total itself is still kept.
                         If chkScheduleD.Checked Then vCost(1, UBound(vCost, 2)) = CStr(vMonthTotal_D)
 
-                        cTCost = GetCostAtTier(dcrLastkWh, iTierTEV, GetTimeOfDayUse(dcrLastDate), GetSeason(dcrLastDate), ScheduleName.ScheduleTOU_D_TEV)
+                        cTCost = GetCostAtTier(dRowKwh, iTierTEV, GetTimeOfDayUse(dtRowDate), GetSeason(dtRowDate), ScheduleName.ScheduleTOU_D_TEV)
                         vMonthTotal_TOUD_TEV = vMonthTotal_TOUD_TEV + cTCost
                         If chkScheduleTEV.Checked Then vCost(2, UBound(vCost, 2)) = CStr(vMonthTotal_TOUD_TEV)
 
                         ' The X value is the date only, so each day's 24 readings share one label.
-                        Chart1.Series(0).Points.AddXY(dcrLastDate.ToString("MM/dd/yyyy"), dcrLastkWh)
+                        Chart1.Series(0).Points.AddXY(dtRowDate.ToString("MM/dd/yyyy"), dRowKwh)
 
                         ' generate the output report
-                        sOutp = sOutp & dcrLastDate.ToString & vbTab & dcrLastkWh.ToString & vbTab & _
+                        sOutp = sOutp & dtRowDate.ToString & vbTab & dRowKwh.ToString & vbTab & _
                             CStr(cDCost) & vbTab & CStr(iTierD) & vbTab & CStr(cTCost) & vbTab & CStr(iTierTEV) & vbTab & _
-                            GetTimeOfDayUse(dcrLastDate).ToString & vbTab & GetSeason(dcrLastDate).ToString & vbTab & vbCrLf
+                            GetTimeOfDayUse(dtRowDate).ToString & vbTab & GetSeason(dtRowDate).ToString & vbTab & vbCrLf
 
-                        iPrevMonthNum = CInt(dcrLastDate.Month)
+                        iPrevMonthNum = CInt(dtRowDate.Month)
                     End If
 
                 Catch ex As MalformedLineException
