@@ -118,7 +118,7 @@ Public Class Form1
                         End If
 
                         ' Handle new month's data, if there is - then reset the month totals
-                        If CInt(dtRowDate.Month) <> iPrevMonthNum Then
+                        If dtRowDate.Month <> iPrevMonthNum Then
                             ' A change of month number starts new totals and tiers, so rows must
                             ' come in time order. A month that reappears later gets a new column
                             ' instead of joining the earlier one.
@@ -182,7 +182,7 @@ Public Class Form1
                             CStr(cDCost) & vbTab & CStr(iTierD) & vbTab & CStr(cTCost) & vbTab & CStr(iTierTEV) & vbTab & _
                             GetTimeOfDayUse(dtRowDate).ToString & vbTab & GetSeason(dtRowDate).ToString & vbTab & vbCrLf
 
-                        iPrevMonthNum = CInt(dtRowDate.Month)
+                        iPrevMonthNum = dtRowDate.Month
                     End If
 
                 Catch ex As MalformedLineException
@@ -523,7 +523,7 @@ Public Class Form1
         If CheckLicense("") = True Then
             If Len(Trim(txtFileName.Text)) > 0 Then
                 If File.Exists(Trim(txtFileName.Text)) = True Then
-                    ParseTextFile(CStr(txtFileName.Text))
+                    ParseTextFile(txtFileName.Text)
                 Else
                     MessageBox.Show("File does not exist, please use the Browse button.", "Refresh Data", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     btnRefresh.Enabled = False
@@ -535,7 +535,7 @@ Public Class Form1
         Else
             ' Without a license, Refresh reloads the sample data, not the file in txtFileName.
             CreateSampleDataFile()
-            ParseTextFile(CStr(appDataFile))
+            ParseTextFile(appDataFile)
         End If
 
     End Sub
